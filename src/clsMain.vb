@@ -53,15 +53,15 @@ Public Class clsMain
     ''' </summary>
     Sub InitInstaller()
         Dim p As New System.Diagnostics.Process
-        Dim Path As String
-        Dim msg As String
+        Dim sDisplayName As String
+        Dim sSystemDir As String
         Dim strMsg As String
 
         ' An empty result means no older version is registered under this uninstall key, so no
         ' uninstall runs. The product code here must match the one passed to msiexec.
-        Path = _ReadRegistry(Registry.LocalMachine, "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{2E1E94E5-EA74-4990-890D-EF4370B2488A}", "DisplayName", "")
-        msg = System.Environment.SystemDirectory
-        If Not msg.EndsWith("\") Then msg &= "\"
+        sDisplayName = _ReadRegistry(Registry.LocalMachine, "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{2E1E94E5-EA74-4990-890D-EF4370B2488A}", "DisplayName", "")
+        sSystemDir = System.Environment.SystemDirectory
+        If Not sSystemDir.EndsWith("\") Then sSystemDir &= "\"
 
 
         ' Read before the uninstall so they can be written back after it.
@@ -72,7 +72,7 @@ Public Class clsMain
 
         Try
 
-            If File.Exists(msg & "msiexec.exe") And Path.Length > 0 Then
+            If File.Exists(sSystemDir & "msiexec.exe") And sDisplayName.Length > 0 Then
                 strMsg = "The InstallShield wizard will now guide you through the rest of " & _
                          "the setup procedure."
                 MessageBox.Show(strMsg, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -81,7 +81,7 @@ Public Class clsMain
                         ' The /x switch uninstalls the product, and /qb shows only a basic
                         ' progress window.
                         .Arguments = "/qb /x {2E1E94E5-EA74-4990-890D-EF4370B2488A}"
-                        .FileName = msg & "msiexec.exe"
+                        .FileName = sSystemDir & "msiexec.exe"
                     End With
                     .Start()
                     ' Waits here so installer.exe does not start while the uninstall is still
