@@ -29,7 +29,6 @@ Public Class clsMain
         Application.DoEvents()
 
         Dim frm As frmMain, frmm As frmMsg
-        Dim docrunner As New Process
         Dim Path As String = Application.StartupPath
         ' File names are appended straight to this folder, so it must end with a backslash.
         If Not Path.EndsWith("\") Then Path &= "\"
@@ -138,7 +137,6 @@ Public Class clsMain
 
     Public Function _SaveRegistry(ByVal ParentKey As RegistryKey, ByVal SubKey As String, ByVal ValueName As String, ByRef Value As Object) As Boolean
         Dim RegKey As RegistryKey
-        Dim Tmp As Object = Value
 
         ' Nothing is stored as an empty string.
         If Value Is Nothing Then Value = ""
@@ -146,8 +144,7 @@ Public Class clsMain
         Try
             RegKey = ParentKey.OpenSubKey(SubKey, True)
             If RegKey Is Nothing Then
-                RegKey = ParentKey
-                RegKey = RegKey.CreateSubKey(SubKey)
+                RegKey = ParentKey.CreateSubKey(SubKey)
             End If
 
             RegKey.SetValue(ValueName, Value)
